@@ -40,7 +40,7 @@ Public Class FileSave
     Private mSavePath As String
     Private mTitle As String
     Private mDefaultName As String
-    Private mDefaultDir As String
+    Private mDefaultDir As String = ""
 
     Public ReadOnly Property FilePath()
         Get

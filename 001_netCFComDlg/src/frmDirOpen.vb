@@ -75,6 +75,7 @@ Friend Class frmDirOpen
     Private Function GetName(ByVal path As String) As String
         Dim name As String
         Dim ilocation As Integer
+        path = path.Replace("/", "\")
         ilocation = path.LastIndexOf("\")
         If curpath = "\" Then
             name = Mid(path, ilocation + 2, path.Length - ilocation)

@@ -177,6 +177,7 @@ Friend Class frmFileOpen
     ''' "Windows".
     ''' </summary>
     Private Function GetName(ByVal path As String) As String
+        path = path.Replace("/", "\")
         Dim idx As Integer = path.LastIndexOf("\")
         If curpath = "\" Then
             GetName = Mid$(path, idx + 2, path.Length - idx)

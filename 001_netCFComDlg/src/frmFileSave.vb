@@ -17,7 +17,7 @@ Partial Friend Class frmFileSave
 
     Private Sub frmFileSave_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' DefDir must be set before the form loads; Trim on Nothing throws.
+        ' An empty DefDir starts at the root.
         If DefDir.Trim = "" Then
             curpath = "\"
         Else
@@ -76,6 +76,7 @@ Partial Friend Class frmFileSave
 
     Private Function GetName(ByVal path As String) As String
         Dim intPos As Integer
+        path = path.Replace("/", "\")
         'Get the last occur of \
         intPos = path.LastIndexOf("\")
         If curpath = "\" Then
