@@ -50,6 +50,15 @@ Public Class DialogTests
                   f.btnSelect.PerformClick()
               End Sub)
         Assert.Equal(Docs & "\a.txt", dlg.SelectedFile)
+
+        ' A start folder that is missing lists nothing, and the dialog stays usable.
+        dlg.LastDirectory = Docs & "\gone"
+        Drive(AddressOf dlg.ShowOpen,
+              Sub(f As frmFileOpen)
+                  Assert.Empty(Names(f.lvFile))
+                  f.btnCancel.PerformClick()
+              End Sub)
+        Assert.Equal("", dlg.SelectedFile)
     End Sub
 
     <Fact>
@@ -63,6 +72,15 @@ Public Class DialogTests
                   f.btnSave.PerformClick()
               End Sub)
         Assert.Equal(Docs & "\work\new.txt", dlg.FilePath)
+
+        ' At the root the folder and the name are joined by one backslash.
+        Dim root As New FileSave
+        Drive(AddressOf root.ShowSave,
+              Sub(f As frmFileSave)
+                  f.txtFileName.Text = "new.txt"
+                  f.btnSave.PerformClick()
+              End Sub)
+        Assert.Equal("\new.txt", root.FilePath)
     End Sub
 
     <Fact>

@@ -57,5 +57,6 @@ Public Class DirOpen
         frmOpen.ShowDialog()
         ' Empty after Cancel.
         DirSelected = frmOpen.lblDir.Text
+        frmOpen.Dispose()
     End Sub
 End Class

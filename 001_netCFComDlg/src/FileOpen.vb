@@ -77,5 +77,6 @@ Public Class FileOpen
         frmOpen.ShowDialog()
         ' Read from the form's label once the modal dialog returns.
         mFile = frmOpen.lblFile.Text.Trim
+        frmOpen.Dispose()
     End Sub
 End Class

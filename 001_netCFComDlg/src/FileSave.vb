@@ -79,7 +79,8 @@ Public Class FileSave
         frmSave.DefDir = mDefaultDir
         frmSave.ShowDialog()
         ' Built after the dialog closes, whichever way it was closed. A folder of "\My Documents"
-        ' and a name of "a.txt" give "\My Documents\a.txt".
-        mSavePath = frmSave.lblPath.Text.Trim & "\" & frmSave.txtFileName.Text.Trim
+        ' and a name of "a.txt" give "\My Documents\a.txt", and the root "\" gives "\a.txt".
+        mSavePath = frmSave.lblPath.Text.Trim.TrimEnd("\"c) & "\" & frmSave.txtFileName.Text.Trim
+        frmSave.Dispose()
     End Sub
 End Class

@@ -81,7 +81,13 @@ Friend Class frmFileOpen
         Dim imax As Integer
         Dim lvals As ListViewItem()
         lvFile.Clear()
-        filelist = Directory.GetFiles(path)
+        ' A folder that can't be listed was already reported by LoadCurDirectories, so it shows
+        ' no files.
+        Try
+            filelist = Directory.GetFiles(path)
+        Catch ex As Exception
+            filelist = New String() {}
+        End Try
         imax = filelist.Length
         ReDim lvals(imax)
         For ii = 0 To imax - 1

@@ -71,6 +71,7 @@ Partial Friend Class frmFileSave
         End Try
         'Display the curpath in label1
         lblPath.Text = curpath
+        Cursor.Current = Cursors.Default
 
     End Sub
 
@@ -141,7 +142,8 @@ Partial Friend Class frmFileSave
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If txtFileName.Text.Trim <> "" Then
             ' The hidden lblPath holds the current folder, which is combined with the typed name.
-            Dim bExists As Boolean = CheckForExist(lblPath.Text & "\" & txtFileName.Text.Trim)
+            ' At the root it is "\" already, so its trailing backslash is dropped first.
+            Dim bExists As Boolean = CheckForExist(lblPath.Text.TrimEnd("\"c) & "\" & txtFileName.Text.Trim)
             If bExists = False Then
                 Me.Close()
             Else
