@@ -166,7 +166,7 @@ Friend Class frmFileOpen
         LoadCurDirectories(curpath + tdname)
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFileOpen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The caller may set mLastDir before showing the form. It is expected without a trailing
         ' backslash, except for the root.
         If mLastDir.Trim <> "" Then
