@@ -44,16 +44,16 @@ Friend Class frmDirOpen
         ' Must be set before the loop, because GetName checks it to decide whether to keep the
         ' leading backslash.
         curpath = path
-        Dim breload As Integer
-        Dim files() As String
+        Dim dirCount As Integer
+        Dim dirs() As String
         Dim i As Integer
         Try
-            files = System.IO.Directory.GetDirectories(path)
-            breload = files.Length()
-            Dim items(breload) As System.Windows.Forms.ListViewItem
-            For i = 0 To breload - 1
+            dirs = System.IO.Directory.GetDirectories(path)
+            dirCount = dirs.Length()
+            Dim items(dirCount) As System.Windows.Forms.ListViewItem
+            For i = 0 To dirCount - 1
                 items(i) = New System.Windows.Forms.ListViewItem
-                items(i).Text = GetName(files(i))
+                items(i).Text = GetName(dirs(i))
                 items(i).ImageIndex = 0
                 lvDir.Items.Add(items(i))
 
