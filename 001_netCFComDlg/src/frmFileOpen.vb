@@ -25,7 +25,6 @@ Friend Class frmFileOpen
     End Sub
 
     Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
-        Dim i As Integer
         Dim idx As ListView.SelectedIndexCollection = lvFile.SelectedIndices
         ' With no file selected the form stays open.
         If idx.Count <= 0 Then

@@ -122,7 +122,7 @@ Partial Friend Class frmFileSave
         Dim tmpname As String
         For i = 1 To curpath.Length
             c = Mid(curpath, i, 1)
-            If CStr(c) = "\" Then count += 1
+            If c = "\" Then count += 1
         Next
         If count = 1 Then
             LoadCurDirectories("\")
